@@ -16,7 +16,7 @@ Public Class ProviderFactoryTests
     <Fact>
     Public Sub MissingAssemblyIsNamedInTheMessage()
         Dim errorMessage As String = ""
-        Dim provider As IDataProvider = InEmptyFolder(Function() ProviderFactory.CreateProvider(True, False, errorMessage))
+        Dim provider = InEmptyFolder(Function() ProviderFactory.CreateProvider(True, False, errorMessage))
         Assert.Null(provider)
         Assert.Contains("[visDataProviderDCService]", errorMessage)
     End Sub
