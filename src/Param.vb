@@ -30,6 +30,7 @@ Public Class Param
                 _valueIsNull = True
             Else
                 _value = value
+                _valueIsNull = False
             End If
         End Set
     End Property

@@ -8,6 +8,8 @@ Public Class ParamTests
             Dim param As New Param With {.Value = nullValue}
             Assert.Equal(Of Object)("", param.Value)
             Assert.True(param.ValueIsDBNull)
+            param.Value = 5
+            Assert.False(param.ValueIsDBNull)
         Next
     End Sub
 
