@@ -10,10 +10,9 @@ Friend Class SharedState
 
     Private Shared Sub InitStore()
         If _store Is Nothing Then
-            Dim newProperties = New StringDictionary()
             ' Installs the dictionary only if it is still Nothing. Concurrent first calls
             ' therefore all end up using one store.
-            Threading.Interlocked.CompareExchange(Of StringDictionary)(_store, newProperties, Nothing)
+            Threading.Interlocked.CompareExchange(Of StringDictionary)(_store, New StringDictionary(), Nothing)
         End If
     End Sub
 
