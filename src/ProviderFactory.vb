@@ -21,16 +21,16 @@ Public Class ProviderFactory
     ''' <returns>Null (check errorMessage) or IDataProvider instance.</returns>
     Public Shared Function CreateProvider(ByVal useWebService As Boolean, ByVal useStormProvider As Boolean, ByRef errorMessage As String) As IDataProvider
 
-        Dim nextAssembly As String = ""
-        Dim nextProviderClass As String = ""
+        Dim assemblyName As String = ""
+        Dim providerClass As String = ""
 
         ' The online provider takes precedence. When both flags are set, useWebService is ignored.
         If useStormProvider Then
-            nextAssembly = StormProviderAssembly
-            nextProviderClass = StormProviderClass
+            assemblyName = StormProviderAssembly
+            providerClass = StormProviderClass
         ElseIf useWebService Then
-            nextAssembly = DCServiceProviderAssembly
-            nextProviderClass = DCServiceProviderClass
+            assemblyName = DCServiceProviderAssembly
+            providerClass = DCServiceProviderClass
         Else
             ' With neither flag set, no load is attempted.
             errorMessage = "A Data Provider is required - but no Providers satisfy the connection information available."
@@ -38,7 +38,7 @@ Public Class ProviderFactory
         End If
 
         'Attempt to load the Provider class (or settle for a failure)
-        Return LoadAssembly(nextAssembly, nextProviderClass, errorMessage)
+        Return LoadAssembly(assemblyName, providerClass, errorMessage)
 
     End Function
 
@@ -51,16 +51,16 @@ Public Class ProviderFactory
 
             ' If the folder lookup fails, the path is a bare file name, which LoadFrom resolves
             ' against the current directory.
-            Dim nextAssembly As Assembly = Assembly.LoadFrom(Path.Combine(GetExecutingAppPath(), assemblyName & ".dll"))
+            Dim providerAssembly As Assembly = Assembly.LoadFrom(Path.Combine(GetExecutingAppPath(), assemblyName & ".dll"))
 
-            If nextAssembly Is Nothing Then
+            If providerAssembly Is Nothing Then
                 errorMessage = "The Assembly could not be created [" & assemblyName & "]"
                 Return Nothing
             End If
 
             ' Needs the namespace-qualified name. A missing type returns Nothing rather than
             ' throwing.
-            Dim providerType As Type = nextAssembly.GetType(typeName)
+            Dim providerType As Type = providerAssembly.GetType(typeName)
             If providerType Is Nothing Then
                 errorMessage = "The [" & typeName & "] class cannot be found on the Provider assembly [" & assemblyName & "]"
                 Return Nothing
@@ -70,9 +70,7 @@ Public Class ProviderFactory
             ' constructor or does not implement IDataProvider. The Catch then reports it. Every
             ' failure returns Nothing with errorMessage set, and success leaves errorMessage
             ' untouched.
-            Dim nextProvider As IDataProvider = CType(Activator.CreateInstance(providerType), IDataProvider)
-
-            Return nextProvider 'This is the main success return
+            Return CType(Activator.CreateInstance(providerType), IDataProvider) 'This is the main success return
 
         Catch ex As Exception
             errorMessage = "The Provider or Assembly could not be created from the assembly [" & assemblyName & "]. Details: " & ex.Message
