@@ -85,11 +85,11 @@ Public Class ProviderFactory
             ' GetEntryAssembly is Nothing when the process was started by unmanaged code, hence
             ' the fallbacks to the caller and then this assembly.
             If Assembly.GetEntryAssembly() IsNot Nothing Then
-                purePath = Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly().GetName().CodeBase)
+                purePath = Path.GetDirectoryName(Assembly.GetEntryAssembly().GetName().CodeBase)
             ElseIf Assembly.GetCallingAssembly() IsNot Nothing Then
-                purePath = Path.GetDirectoryName(System.Reflection.Assembly.GetCallingAssembly().GetName().CodeBase)
+                purePath = Path.GetDirectoryName(Assembly.GetCallingAssembly().GetName().CodeBase)
             Else
-                purePath = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase)
+                purePath = Path.GetDirectoryName(Assembly.GetExecutingAssembly().GetName().CodeBase)
             End If
             If purePath.ToLower.StartsWith("file:\") Then
                 purePath = purePath.Substring("file:\".Length)
